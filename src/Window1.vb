@@ -19,7 +19,7 @@ Public Class Window1
                 ' Text before the last space is the taxon, as in "Fungi ITS.fa" → "Fungi". The
                 ' check is i > 0, so a space at position 0 is not taken as a separator. A name
                 ' with no space uses everything before the extension.
-                Dim i As Integer = filepath.LastIndexOf("\") + 1
+                Dim i As Integer = filepath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
                 filepath = filepath.Substring(i)
                 i = filepath.LastIndexOf(" ")
                 If i > 0 Then
@@ -55,7 +55,7 @@ Public Class Window1
         ComboBox1.BeginUpdate()
         ' Files whose name has no space are skipped here, so they offer no gene choice.
         For Each filepath In pathList
-            Dim i As Integer = filepath.LastIndexOf("\") + 1
+            Dim i As Integer = filepath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
             filepath = filepath.Substring(i)
             i = filepath.LastIndexOf(" ")
             If i > 0 Then

@@ -17,7 +17,7 @@ Public Class Window3
         Dim Item As String
         For Each Item In filePaths
             ' For "...\database\X.fa" this leaves "X".
-            Dim loc As Integer = Item.LastIndexOf("\") + 1
+            Dim loc As Integer = Item.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1
             Item = Item.Substring(loc)
             loc = Item.LastIndexOf(".")
             Item = Item.Substring(0, loc)
