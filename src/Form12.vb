@@ -1,0 +1,5 @@
+Public Class Form12
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Close()
+    End Sub
+End Class
