@@ -4,8 +4,6 @@ Public Class AmbiguityTests
     <Fact>
     Sub CancelAbandonsTheSubmission()
         Dim dir As String = Run.Folder()
-        File.WriteAllText(Path.Combine(dir, "muscle.exe"), "")
-        File.WriteAllText(Path.Combine(dir, "database", "Meloidogyne NAD5.fa"), ">Meloidogyne_incognita x" & vbCrLf & "ACGTACGT" & vbCrLf)
         Dim w As New PPNID.Window1
         w.Show()
         w.ComboBox.SelectedIndex = 0
@@ -19,6 +17,5 @@ Public Class AmbiguityTests
         w.Button2.PerformClick()
         Assert.Contains("position 5.", asked)
         Assert.Empty(Directory.GetFiles(Path.Combine(dir, "result")))
-        w.Close()
     End Sub
 End Class

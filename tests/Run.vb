@@ -3,29 +3,41 @@ Imports System.IO
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The program's folder as the tests lay it out, and answers to the dialogs that the program opens.
+''' The program's folder as start.sh lays it out, and answers to the dialogs that the program opens.
 ''' </summary>
 Module Run
+    ReadOnly Repository As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+
     ''' <summary>
-    ''' Makes a new folder with result\ and database\ and makes it the current directory, as every
-    ''' path of the program hangs off it.
+    ''' Closes the windows that earlier tests left open, then makes a new folder with muscle.exe,
+    ''' PhyML.exe and phyml.exe from stubs\, a copy of database\ and an empty result\, and makes it
+    ''' the current directory, as every path of the program hangs off it.
     ''' </summary>
     Function Folder() As String
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
         Dim dir As String = Path.Combine(Path.GetTempPath(), "ppnid-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(dir, "result"))
         Directory.CreateDirectory(Path.Combine(dir, "database"))
+        For Each f As String In Directory.GetFiles(Path.Combine(Repository, "database"))
+            File.Copy(f, Path.Combine(dir, "database", Path.GetFileName(f)))
+        Next
+        File.Copy(Path.Combine(Repository, "stubs", "muscle.exe"), Path.Combine(dir, "muscle.exe"))
+        File.Copy(Path.Combine(Repository, "stubs", "PhyML.exe"), Path.Combine(dir, "PhyML.exe"))
+        File.Copy(Path.Combine(Repository, "stubs", "PhyML.exe"), Path.Combine(dir, "phyml.exe"))
         Directory.SetCurrentDirectory(dir)
         Return dir
     End Function
 
     ''' <summary>
-    ''' Starts a timer that hands the first open form of type T to answer, so a modal dialog opened
-    ''' by the next call is closed.
+    ''' Starts a timer that hands the first visible form of type T to answer, so that a modal dialog
+    ''' opened by the next call is answered.
     ''' </summary>
     Sub Answer(Of T As Form)(answer As Action(Of T))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   Dim f As T = Opened(Of T)()
                                    If f IsNot Nothing Then
                                        timer.Stop()
                                        answer(f)
@@ -33,4 +45,11 @@ Module Run
                                End Sub
         timer.Start()
     End Sub
+
+    ''' <summary>
+    ''' The first visible form of type T, or Nothing.
+    ''' </summary>
+    Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
 End Module
