@@ -94,8 +94,6 @@ Public Class Window1
     '生成FASTA文件
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim appDir As String = Directory.GetCurrentDirectory    'get directory of appliacation
-        ' The -in and -fastaout paths are passed to cmd.exe unquoted, so a blank in the
-        ' application path would split them into separate arguments.
         If appDir.IndexOf(" ") >= 0 Then
             MessageBox.Show("Application-path should not contains blank. Please rename the foldername then try again.")
         Else
@@ -256,8 +254,8 @@ Public Class Window1
                                 sequence = System.IO.File.ReadAllText(seqpath)
                             Loop
                             '使用muscle进行序列排列
-                            Dim arguments1 As String = "/c """ + appDir + "\muscle.exe"" -in " + seqpath + " -fastaout " + appDir + "\result\seqsa.fa"
-                            Dim command1 As String = "C:\Windows\System32\cmd.exe"
+                            Dim arguments1 As String = "-in """ + seqpath + """ -fastaout """ + appDir + "\result\seqsa.fa"""
+                            Dim command1 As String = musclepath
                             Dim muscleProcess As New Process()
                             With muscleProcess.StartInfo
                                 .FileName = command1

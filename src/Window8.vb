@@ -81,7 +81,7 @@ Public Class Window8
 
         ReDim sname(num) '用于储存序列名
         Dim i0 As Integer = 0
-        For Each line As String In File.ReadAllText(atd).Split(Chr(13))
+        For Each line As String In File.ReadAllText(atd).Split(Chr(10))
 
 
             ' Lines beyond num+1 are ignored.
@@ -91,9 +91,9 @@ Public Class Window8
             i0 += 1
         Next
 
-        ' Splitting on CR leaves the LF at the start of the next line; it is removed here.
+        ' Splitting on LF leaves the CR of a CRLF line end; it is removed here.
         For i1 = 0 To sname.Length - 1
-            sname(i1) = Replace(sname(i1), vbLf, "")
+            sname(i1) = Replace(sname(i1), vbCr, "")
         Next
 
         '首先生成整颗生化树，用0代表

@@ -8,9 +8,6 @@ Public Class cytbin
 
     Private Sub button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim cdir As String = System.IO.Directory.GetCurrentDirectory()
-        ' The muscle command line quotes only the muscle.exe path; the input and output paths are
-        ' passed unquoted, so a space anywhere in the folder would split them into separate
-        ' arguments.
         If cdir.IndexOf(" ") >= 0 Then
             MessageBox.Show("Application-path should not contains blank. Please rename the foldername then try again.")
             Exit Sub
@@ -166,8 +163,8 @@ Public Class cytbin
         Do Until em3.Equals(em2)
             em3 = System.IO.File.ReadAllText(pseqfa)
         Loop
-        Dim cmstr1 = "/c """ & cdir & "\muscle.exe"" -in " & pseqfa & " -fastaout " & cdir & "\result\seqsa.fa"
-        Dim command As String = "C:\Windows\system32\cmd.exe"
+        Dim cmstr1 = "-in """ & pseqfa & """ -fastaout """ & cdir & "\result\seqsa.fa"""
+        Dim command As String = pmuse
         Dim p As New Process
         With p.StartInfo
             .FileName = command
