@@ -126,24 +126,29 @@ Public Class Window5
             End If
         Next
 
+        ' Each record's rate to the user's sequence, as Window7 computes it.
+        For i = 1 To dnas.Length - 1
+            dnas(i).Compare(dnas(0))
+        Next
+
         ' Row 0 is skipped. A zero rate with one of the listed names sets d = 0 and stops. A zero
         ' rate with any other name sets d = 1 but keeps scanning. A rate up to 0.2 sets d = 1 and
         ' stops, so the first qualifying record decides.
         For i = 1 To dnas.Length - 1
             If dnas(i).unlikerate = 0 Then
-                If InStr(dnas(i).name, "Meloidogyne_luci") > 0 Then
+                If InStr(dnas(i).name, "Meloidogyne luci") > 0 Then
                     d = 0
                     Exit For
-                ElseIf InStr(dnas(i).name, "Meloidogyne_incognita") > 0 Then
+                ElseIf InStr(dnas(i).name, "Meloidogyne incognita") > 0 Then
                     d = 0
                     Exit For
-                ElseIf InStr(dnas(i).name, "Meloidogyne_javanica") > 0 Then
+                ElseIf InStr(dnas(i).name, "Meloidogyne javanica") > 0 Then
                     d = 0
                     Exit For
-                ElseIf InStr(dnas(i).name, "Meloidogyne_inornata") > 0 Then
+                ElseIf InStr(dnas(i).name, "Meloidogyne inornata") > 0 Then
                     d = 0
                     Exit For
-                ElseIf InStr(dnas(i).name, "Meloidogyne_arenaria") > 0 Then
+                ElseIf InStr(dnas(i).name, "Meloidogyne arenaria") > 0 Then
                     d = 0
                     Exit For
                 Else
