@@ -8,11 +8,7 @@ Public Class AlignmentTests
     ''' and shows a Window5 built on it.
     ''' </summary>
     Shared Function Shown(ParamArray references As String()) As PPNID.Window5
-        Dim fa As String = ">your_sequence" & vbCrLf & Query
-        For Each r As String In references
-            fa &= vbCrLf & ">" & r.Replace(" ", vbCrLf)
-        Next
-        File.WriteAllText(Path.Combine("result", "seqsa.fa"), fa)
+        Run.Alignment({"your_sequence " & Query}.Concat(references).ToArray())
         Dim w As New PPNID.Window5
         w.Show()
         Return w
@@ -39,5 +35,36 @@ Public Class AlignmentTests
         Assert.Equal(2, w.d)
         w.Button.PerformClick()
         Assert.NotNull(Run.Opened(Of PPNID.Window9)())
+    End Sub
+
+    <Fact>
+    Sub AlignmentIsDrawnWithTheUsersSequenceFirst()
+        Run.Folder()
+        Run.Alignment("Meloidogyne_incognita " & Query, "your_sequence " & Query.Replace("A", "C"), "Meloidogyne_javanica " & Query)
+        Dim cells As Bitmap = CType(New PPNID.Window5().PictureBox1.Image, Bitmap)
+        Assert.Equal(New Size(12 * 40, 12 * 3), cells.Size)
+        ' The second column holds T in every row, the fifth A in the references and C in the user's.
+        Assert.Equal(Color.LightBlue.ToArgb(), cells.GetPixel(12 + 10, 3).ToArgb())
+        Assert.Equal(Color.SpringGreen.ToArgb(), cells.GetPixel(48 + 10, 3).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), cells.GetPixel(48 + 10, 12 + 3).ToArgb())
+    End Sub
+
+    <Fact>
+    Sub SuggestedIdentificationRanksTheClosestReferences()
+        Dim dir As String = Run.Folder()
+        ' 3, 1, 9 and 2 of 40 columns differ from Query.
+        Run.Alignment("your_sequence " & Query,
+                      "Meloidogyne_arenaria ATGGATCCGTCGGCGAACAATAGAGTTTTTTTGATAGCAA",
+                      "Meloidogyne_incognita ATGGATCCGTCGGCGAACAATAGAGTTTTTTTGATAGGTA",
+                      "Pratylenchus_penetrans TTGCAACCGACGGCTAACTATTGAGATTTATTGATAGGTT",
+                      "Meloidogyne_javanica ATGGATCCGTCGGCGAACAATAGAGTTTTTTTGATAGGAA")
+        Dim w As New PPNID.Window7
+        w.Show()
+        Assert.Equal({"Meloidogyne incognita", "Meloidogyne javanica", "Meloidogyne arenaria"}, {w.TextBox1.Text, w.TextBox2.Text, w.TextBox3.Text})
+        Assert.Equal("The nucleotide differences: 1     Different rate: 2.5%", w.lb1.Text)
+        Assert.Equal("The nucleotide differences: 3     Different rate: 7.5%", w.lb3.Text)
+        w.Button1.PerformClick()
+        Assert.NotNull(w.PictureBox1.Image)
+        Assert.True(File.Exists(Path.Combine(dir, "result", "analysis.png")))
     End Sub
 End Class

@@ -18,4 +18,19 @@ Public Class AmbiguityTests
         Assert.Contains("position 5.", asked)
         Assert.Empty(Directory.GetFiles(Path.Combine(dir, "result")))
     End Sub
+
+    <Fact>
+    Sub ContinueTurnsAmbiguitiesIntoN()
+        Dim dir As String = Run.Folder()
+        Dim w As New PPNID.Window1
+        w.Show()
+        w.ComboBox.SelectedIndex = 0
+        w.ComboBox1.SelectedItem = " NAD5"
+        Dim sequence As String = File.ReadAllLines(Path.Combine(dir, "database", "Meloidogyne NAD5.fa"))(1).Substring(0, 400)
+        w.TextBox.Text = sequence.Substring(0, 100).ToLower() & "yrswkm" & sequence.Substring(100)
+        Run.Answer(Of PPNID.Form10)(Sub(f) f.Button1.PerformClick(), 6)
+        w.Button2.PerformClick()
+        Assert.EndsWith(">your_sequence$" & vbCrLf & sequence.Substring(0, 100) & "NNSNNN" & sequence.Substring(100),
+                        File.ReadAllText(Path.Combine(dir, "result", "seq.fa")))
+    End Sub
 End Class

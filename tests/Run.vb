@@ -31,15 +31,16 @@ Module Run
     End Function
 
     ''' <summary>
-    ''' Starts a timer that hands the first visible form of type T to answer, so that a modal dialog
-    ''' opened by the next call is answered.
+    ''' Starts a timer that hands each visible form of type T to answer, the given number of times,
+    ''' so that the modal dialogs opened by the next call are answered.
     ''' </summary>
-    Sub Answer(Of T As Form)(answer As Action(Of T))
+    Sub Answer(Of T As Form)(answer As Action(Of T), Optional times As Integer = 1)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    Dim f As T = Opened(Of T)()
                                    If f IsNot Nothing Then
-                                       timer.Stop()
+                                       times -= 1
+                                       If times = 0 Then timer.Stop()
                                        answer(f)
                                    End If
                                End Sub
@@ -47,9 +48,38 @@ Module Run
     End Sub
 
     ''' <summary>
+    ''' Runs act, closing the message box it shows, and returns that box's title and text as
+    ''' "title: text", or Nothing when it showed none. Mono shows a message box as a form that
+    ''' holds its text in msgbox_text.
+    ''' </summary>
+    Function Message(act As Action) As String
+        Dim said As String = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Visible AndAlso o.GetType().Name = "MessageBoxForm")
+                                   If f IsNot Nothing Then
+                                       timer.Stop()
+                                       said = f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                       f.Close()
+                                   End If
+                               End Sub
+        timer.Start()
+        act()
+        timer.Stop()
+        Return said
+    End Function
+
+    ''' <summary>
     ''' The first visible form of type T, or Nothing.
     ''' </summary>
     Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
     End Function
+
+    ''' <summary>
+    ''' Writes result\seqsa.fa as the program leaves it after muscle, from records "name sequence".
+    ''' </summary>
+    Sub Alignment(ParamArray records As String())
+        File.WriteAllText(Path.Combine("result", "seqsa.fa"), String.Join(vbCrLf, records.Select(Function(r) ">" & r.Replace(" ", vbCrLf))))
+    End Sub
 End Module
