@@ -26,7 +26,7 @@ Public Class AmbiguityTests
         w.Show()
         w.ComboBox.SelectedIndex = 0
         w.ComboBox1.SelectedItem = " NAD5"
-        Dim sequence As String = File.ReadAllLines(Path.Combine(dir, "database", "Meloidogyne NAD5.fa"))(1).Substring(0, 400)
+        Dim sequence As String = Run.Reference("Meloidogyne NAD5.fa", 2).Substring(0, 400)
         w.TextBox.Text = sequence.Substring(0, 100).ToLower() & "yrswkm" & sequence.Substring(100)
         Run.Answer(Of PPNID.Form10)(Sub(f) f.Button1.PerformClick(), 6)
         w.Button2.PerformClick()

@@ -1,13 +1,6 @@
 Imports System.IO
 
 Public Class IdentificationTests
-    ''' <summary>
-    ''' Line n (1-based) of a file of database\, without its line end.
-    ''' </summary>
-    Shared Function Reference(file As String, n As Integer) As String
-        Return IO.File.ReadAllLines(Path.Combine("database", file))(n - 1)
-    End Function
-
     <Fact>
     Sub StandardIdentificationAlignsAndShowsTheAlignment()
         Dim dir As String = Run.Folder()
@@ -17,7 +10,7 @@ Public Class IdentificationTests
         w.ComboBox.SelectedIndex = 0
         Assert.Equal({" CYTB", " NAD5"}, w.ComboBox1.Items.Cast(Of String)().OrderBy(Function(s) s))
         w.ComboBox1.SelectedItem = " NAD5"
-        w.TextBox.Text = Reference("Meloidogyne NAD5.fa", 4)
+        w.TextBox.Text = Run.Reference("Meloidogyne NAD5.fa", 4)
         w.Button2.PerformClick()
         Assert.Contains(">your_sequence", File.ReadAllText(Path.Combine(dir, "result", "seqsa.fa")))
         Assert.Contains("your_sequence", File.ReadAllLines(Path.Combine(dir, "result", "name.txt")))
@@ -30,7 +23,7 @@ Public Class IdentificationTests
         Run.Folder()
         Dim w As New PPNID.cytbin
         w.Show()
-        w.TextBox.Text = Reference("Meloidogyne CYTB.fa", 2)
+        w.TextBox.Text = Run.Reference("Meloidogyne CYTB.fa", 2)
         w.Button2.PerformClick()
         Dim table As ListView = Run.Opened(Of PPNID.cytb)().ListView
         Dim headers = table.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text)
@@ -74,15 +67,15 @@ Public Class IdentificationTests
         Run.Folder()
         Dim w As New PPNID.Window2
         w.Show()
-        w.TextBox.Text = Reference("Meloidogyne NAD5.fa", 2)
+        w.TextBox.Text = Run.Reference("Meloidogyne NAD5.fa", 2)
         w.Button2.PerformClick()
         Dim table As ListView = Run.Opened(Of PPNID.nad)().ListView
         Assert.Equal({"name/position", "46", "47", "138", "175", "196", "217", "229", "248", "330", "370", "371", "402", "436"},
                      table.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text))
         Assert.Equal(6, table.Items.Count)
         table.FindForm().Hide()
-        CheckOutcomes(Of PPNID.nad)(w.TextBox, w.Button2, Function(n) n.Button1, Reference("Meloidogyne NAD5.fa", 2),
-                                    Reference("Meloidogyne NAD5.fa", 8), 46, Function() Run.Opened(Of PPNID.Form12)())
+        CheckOutcomes(Of PPNID.nad)(w.TextBox, w.Button2, Function(n) n.Button1, Run.Reference("Meloidogyne NAD5.fa", 2),
+                                    Run.Reference("Meloidogyne NAD5.fa", 8), 46, Function() Run.Opened(Of PPNID.Form12)())
     End Sub
 
     <Fact>
@@ -90,8 +83,8 @@ Public Class IdentificationTests
         Run.Folder()
         Dim w As New PPNID.cytbin
         w.Show()
-        CheckOutcomes(Of PPNID.cytb)(w.TextBox, w.Button2, Function(c) c.Button1, Reference("Meloidogyne CYTB.fa", 2),
-                                     Reference("Meloidogyne CYTB.fa", 8), 96, Function() Run.Opened(Of PPNID.Idc)())
+        CheckOutcomes(Of PPNID.cytb)(w.TextBox, w.Button2, Function(c) c.Button1, Run.Reference("Meloidogyne CYTB.fa", 2),
+                                     Run.Reference("Meloidogyne CYTB.fa", 8), 96, Function() Run.Opened(Of PPNID.Idc)())
     End Sub
 
     <Fact>
@@ -115,7 +108,7 @@ Public Class IdentificationTests
     <Fact>
     Sub BarcodingSitesFollowGapsAndFixedOffsets()
         Run.Folder()
-        Dim query As String = Reference("Meloidogyne CYTB.fa", 2)
+        Dim query As String = Run.Reference("Meloidogyne CYTB.fa", 2)
         ' A gap at column 10 moves every later base, and so every site, one column to the right.
         Dim gapped As String = query.Substring(0, 10) & "-" & query.Substring(10, query.Length - 11)
         Run.Alignment("your_sequence " & query.Substring(0, 480), "Meloidogyne_gapped " & gapped.Substring(0, 480))

@@ -77,6 +77,13 @@ Module Run
     End Function
 
     ''' <summary>
+    ''' Line n (1-based) of a file of database\, without its line end.
+    ''' </summary>
+    Function Reference(file As String, n As Integer) As String
+        Return IO.File.ReadAllLines(Path.Combine("database", file))(n - 1)
+    End Function
+
+    ''' <summary>
     ''' Writes result\seqsa.fa as the program leaves it after muscle, from records "name sequence".
     ''' </summary>
     Sub Alignment(ParamArray records As String())
