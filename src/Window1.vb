@@ -121,7 +121,7 @@ Public Class Window1
                         ' Upper-casing lets lower-case input pass the character check below.
                         Dim seq As String = TextBox.Text.ToUpper
                         '检查输入合法
-                        If Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(seq, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), vbCrLf, ""), vbCr, ""), vbLf, ""), " ", "") <> "" Then
+                        If Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(seq, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), "B", ""), "H", ""), "D", ""), "V", ""), "N", ""), vbCrLf, ""), vbCr, ""), vbLf, ""), " ", "") <> "" Then
                             MessageBox.Show("Ilegal input", "Warning")
                         Else
                             '将N展开
@@ -152,6 +152,7 @@ Public Class Window1
                                 If i = 2 Then
                                     Exit Sub
                                 End If
+                                seq = Replace(seq, "S", "N")
                             End If
                             If seq.IndexOf("W") >= 0 Then
                                 i = seq.IndexOf("W") + 1

@@ -33,10 +33,10 @@ Public Class Window2
 
         ' Upper-casing first lets lower-case input pass the check below.
         Dim inputseq As String = TextBox.Text.ToUpper()
-        ' Strips every allowed symbol: A, G, T, C, the ambiguity codes Y, R, S, W, K, M, line
-        ' breaks and spaces. Anything left, including N or "-", rejects the input; e.g. "acgt n"
-        ' leaves "N". Empty input leaves nothing and passes.
-        Dim nochars As String = Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(inputseq, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), vbCrLf, ""), vbLf, ""), vbCr, ""), " ", "")
+        ' Strips every allowed symbol: A, G, T, C, the ambiguity codes Y, R, S, W, K, M, B, H, D,
+        ' V, N, line breaks and spaces. Anything left, such as "-", rejects the input; e.g.
+        ' "acgt-" leaves "-". Empty input leaves nothing and passes.
+        Dim nochars As String = Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(inputseq, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), "B", ""), "H", ""), "D", ""), "V", ""), "N", ""), vbCrLf, ""), vbLf, ""), vbCr, ""), " ", "")
 
         If Not nochars = "" Then
             MessageBox.Show("Ilegal input", "Warning")
@@ -72,6 +72,7 @@ Public Class Window2
 
             If h = 2 Then Exit Sub
 
+            inputseq = Replace(inputseq, "S", "N")
         End If
 
         If inputseq.IndexOf("W") >= 0 Then

@@ -29,9 +29,9 @@ Public Class cytbin
 
         Dim ipt As String = TextBox.Text
         ipt = ipt.ToUpper()
-        ' Only A, G, T, C and the ambiguity letters Y, R, S, W, K, M are accepted, together with
-        ' line breaks and spaces.
-        If Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(ipt, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), vbCrLf, ""), vbLf, ""), vbCr, ""), " ", "") <> "" Then
+        ' Only A, G, T, C and the ambiguity letters Y, R, S, W, K, M, B, H, D, V, N are accepted,
+        ' together with line breaks and spaces.
+        If Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(ipt, "A", ""), "G", ""), "T", ""), "C", ""), "Y", ""), "R", ""), "S", ""), "W", ""), "K", ""), "M", ""), "B", ""), "H", ""), "D", ""), "V", ""), "N", ""), vbCrLf, ""), vbLf, ""), vbCr, ""), " ", "") <> "" Then
             MessageBox.Show("Ilegal input", "Warning")
             Exit Sub
         End If
@@ -62,6 +62,8 @@ Public Class cytbin
             i = Form10.Action(i)
             If i = 2 Then
                 Exit Sub
+            Else
+                ipt = Replace(ipt, "S", "N")
             End If
         End If
         If ipt.IndexOf("W") >= 0 Then

@@ -27,10 +27,10 @@ Public Class AmbiguityTests
         w.ComboBox.SelectedIndex = 0
         w.ComboBox1.SelectedItem = " NAD5"
         Dim sequence As String = Run.Reference("Meloidogyne NAD5.fa", 2).Substring(0, 400)
-        w.TextBox.Text = sequence.Substring(0, 100).ToLower() & "yrswkm" & sequence.Substring(100)
-        Run.Answer(Of PPNID.Form10)(Sub(f) f.Button1.PerformClick(), 6)
+        w.TextBox.Text = sequence.Substring(0, 100).ToLower() & "yrswkmbhdvn" & sequence.Substring(100)
+        Run.Answer(Of PPNID.Form10)(Sub(f) f.Button1.PerformClick(), 10)
         w.Button2.PerformClick()
-        Assert.EndsWith(">your_sequence$" & vbCrLf & sequence.Substring(0, 100) & "NNSNNN" & sequence.Substring(100),
+        Assert.EndsWith(">your_sequence$" & vbCrLf & sequence.Substring(0, 100) & New String("N"c, 11) & sequence.Substring(100),
                         File.ReadAllText(Path.Combine(dir, "result", "seq.fa")))
     End Sub
 End Class

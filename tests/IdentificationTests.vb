@@ -96,7 +96,7 @@ Public Class IdentificationTests
         Assert.Equal("Warning: Please choose a databank.", Run.Message(Sub() w.Button2.PerformClick()))
         w.ComboBox.SelectedIndex = 0
         w.ComboBox1.SelectedItem = " NAD5"
-        w.TextBox.Text = "ACGTNACGT"
+        w.TextBox.Text = "ACGT-ACGT"
         Assert.Equal("Warning: Ilegal input", Run.Message(Sub() w.Button2.PerformClick()))
         File.Delete(Path.Combine(dir, "database", "Meloidogyne NAD5.fa"))
         Assert.Contains(": Meloidogyne NAD5.fa not found.", Run.Message(Sub() w.Button2.PerformClick()))
