@@ -77,6 +77,8 @@ Public Class Window5
         strFrag = result
         count = 0  'number of sequence
         For Each strFrag In strFrag.Split(sep)
+            ' Pieces beyond the counted records, like the one after a final line break, are ignored.
+            If count >= dnas.Length Then Exit For
             If flgName Then
                 'now is name
                 pos = strFrag.IndexOf(" ")

@@ -54,6 +54,8 @@ Public Class Window7
         vstrseq = Replace(Replace(Replace(vstrseq, ">", ""), vbCrLf, "$"), vbLf, "")
         Dim vData() As String = vstrseq.Split(New Char() {"$"c})
         For Each seq As String In vData
+            ' Pieces beyond the counted records, like the one after a final line break, are ignored.
+            If itmp >= mDna.Length Then Exit For
             If aa Then
                 Dim strIndex As Integer
                 strIndex = seq.IndexOf(" ")
@@ -128,7 +130,8 @@ Public Class Window7
         minr = mDna(1).unlikerate
         ReDim dnaas(m1 - 1)
         ReDim dnaan(m1 - 1)
-        Dim da(m1 - 1) As Single
+        ' One slot for each of the other top references.
+        Dim da(m1 - 2) As Single
         ' For each top reference, averages its smallest distances to the other top references (at
         ' most 5), e.g. 0.01, 0.02, 0.02, 0.03, 0.05 give 0.026.
         For i = 1 To m1
@@ -137,11 +140,11 @@ Public Class Window7
             For k = 1 To m1
                 If k <> i Then
                     mDna(i).Compare(mDna(k))
-                    da(k - 1) = mDna(i).unlikerate
+                    da(If(k < i, k - 1, k - 2)) = mDna(i).unlikerate
                 End If
             Next
             Dim x As Single, p As Integer
-            For j = 1 To m1 - 1
+            For j = 1 To m1 - 2
                 x = da(j)
                 p = j - 1
                 Do While (p >= 0) AndAlso (da(p) > x) ' 查找元素x应该出现的位置 
@@ -152,7 +155,7 @@ Public Class Window7
             Next
 
             Dim m01 As Integer = 5
-            If mDna.Length <= 5 Then m01 = mDna.Length - 1
+            If m1 <= 5 Then m01 = m1 - 1
             For j = 1 To m01
                 dnaas(i - 1) += da(j - 1)
             Next
@@ -183,6 +186,8 @@ Public Class Window7
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' Nothing to draw when the constructor stopped before reading the alignment.
+        If dnaas Is Nothing Then Exit Sub
         ' Bolds the help headings; the text must contain these exact strings.
         Dim sstr As String = "How to interpret this plot?"
         Dim istar As Integer = RichTextBox1.Text.IndexOf(sstr)

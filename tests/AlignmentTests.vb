@@ -41,6 +41,8 @@ Public Class AlignmentTests
     Sub AlignmentIsDrawnWithTheUsersSequenceFirst()
         Run.Folder()
         Run.Alignment("Meloidogyne_incognita " & Query, "your_sequence " & Query.Replace("A", "C"), "Meloidogyne_javanica " & Query)
+        ' A final line break, as a file usually ends, adds no record.
+        File.AppendAllText(Path.Combine("result", "seqsa.fa"), vbCrLf)
         Dim cells As Bitmap = CType(New PPNID.Window5().PictureBox1.Image, Bitmap)
         Assert.Equal(New Size(12 * 40, 12 * 3), cells.Size)
         ' The second column holds T in every row, the fifth A in the references and C in the user's.
@@ -58,8 +60,14 @@ Public Class AlignmentTests
                       "Meloidogyne_incognita ATGGATCCGTCGGCGAACAATAGAGTTTTTTTGATAGGTA",
                       "Pratylenchus_penetrans TTGCAACCGACGGCTAACTATTGAGATTTATTGATAGGTT",
                       "Meloidogyne_javanica ATGGATCCGTCGGCGAACAATAGAGTTTTTTTGATAGGAA")
+        File.AppendAllText(Path.Combine(dir, "result", "seqsa.fa"), vbCrLf)
         Dim w As New PPNID.Window7
         w.Show()
+        ' Each reference's mean distance, in 120ths, to the three others: 1, 2 and 10 of 40 columns
+        ' for incognita, 1, 1 and 11 for javanica, 2, 1 and 12 for arenaria, 10, 11 and 12 for
+        ' Pratylenchus.
+        Dim means = CType(GetType(PPNID.Window7).GetField("dnaas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), Single())
+        Assert.Equal({13, 13, 15, 33}, means.Select(Function(x) CInt(x * 120)))
         Assert.Equal({"Meloidogyne incognita", "Meloidogyne javanica", "Meloidogyne arenaria"}, {w.TextBox1.Text, w.TextBox2.Text, w.TextBox3.Text})
         Assert.Equal("The nucleotide differences: 1     Different rate: 2.5%", w.lb1.Text)
         Assert.Equal("The nucleotide differences: 3     Different rate: 7.5%", w.lb3.Text)
