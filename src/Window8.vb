@@ -162,9 +162,8 @@ Public Class Window8
 
         '把A分支的bootstrap切下来，并重新给tr.a赋值
         la1 = str0.LastIndexOf(":")   '找到最后一个冒号
-        ' The implicit string to Single conversion follows the current culture's decimal
-        ' separator.
-        Dim ah As Single = str0.Substring(la1 + 1)
+        ' Val reads a dot as the decimal separator, as PhyML writes it, whatever the culture.
+        Dim ah As Single = Val(str0.Substring(la1 + 1))
         ctree(0).ac = ah
         str0 = str0.Substring(0, la1)
         If Isend(str0) Then
@@ -179,7 +178,7 @@ Public Class Window8
 
         '把B分支的bootstrap切下来，并重新给tr.b赋值
         la1 = str1.LastIndexOf(":")   '找到最后一个冒号
-        Dim bh As Single = str1.Substring(la1 + 1)
+        Dim bh As Single = Val(str1.Substring(la1 + 1))
         ctree(0).bc = bh
         str1 = str1.Substring(0, la1)
         If Isend(str1) Then
@@ -298,7 +297,7 @@ Public Class Window8
 
         '读取AN的bootstrap
         la1 = str0.LastIndexOf(":")   '找到最后一个冒号
-        ah = str0.Substring(la1 + 1)
+        ah = Val(str0.Substring(la1 + 1))
         ctree(indt).ac = ah
         str0 = str0.Substring(0, la1)
         If Isend(str0) Then
@@ -312,7 +311,7 @@ Public Class Window8
 
         '读取BN的Bootstrap
         la1 = (str1.LastIndexOf(":"))  '找到最后一个冒号
-        bh = str1.Substring(la1 + 1)
+        bh = Val(str1.Substring(la1 + 1))
         ctree(indt).bc = bh
         str1 = str1.Substring(0, la1)
         If Isend(str1) Then
@@ -327,6 +326,8 @@ Public Class Window8
         Findtree = retur
     End Function
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' Nothing to draw when the constructor stopped before reading a tree.
+        If ctree Is Nothing Then Exit Sub
         Dim pwidth As Single
         Dim pheigth As Single
         pwidth = PictureBox1.Width '画布的最大宽度
@@ -535,9 +536,9 @@ Public Class Window8
 
         If tmpstr <> "" Then
 
-            ' Support text is converted by the current culture and rounded to two places, e.g.
-            ' 0.956 to 0.96.
-            Dim tempti As Double = tmpstr
+            ' Support text is read with a dot as the decimal separator and rounded to two places,
+            ' e.g. 0.956 to 0.96.
+            Dim tempti As Double = Val(tmpstr)
             tempti = Math.Round(tempti, 2)
             tmpstr = tempti.ToString
 
@@ -593,7 +594,7 @@ Public Class Window8
 
     'scientific
     Public Function scientific(ByVal boot As String) As String
-        Dim tempre As Double = boot
+        Dim tempre As Double = Val(boot)
         Dim time As Integer = 0
         If tempre > 0 AndAlso tempre < 0.01 Then '小于0.01
             Do While tempre < 1
