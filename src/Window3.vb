@@ -42,6 +42,10 @@ Public Class Window3
 
         Dim selected_file As String
         selected_file = ComboBox.Text
+        If selected_file = "" Then
+            MessageBox.Show("Please choose a databank.", "Warning")
+            Exit Sub
+        End If
 
         Dim dna_string As String
         dna_string = File.ReadAllText(direct + "\" + "database" + "\" + selected_file + ".fa")

@@ -7,6 +7,7 @@ Public Class ReferenceTests
         Dim w As New PPNID.Window3
         w.Show()
         Assert.Equal({"Meloidogyne CYTB", "Meloidogyne NAD5"}, w.ComboBox.Items.Cast(Of String)().OrderBy(Function(s) s))
+        Assert.Equal("Warning: Please choose a databank.", Run.Message(Sub() w.Button.PerformClick()))
         w.ComboBox.SelectedItem = "Meloidogyne NAD5"
         Assert.Equal("Meloidogyne javanica", w.ComboBox1.Items(1))
         w.Button.PerformClick()
