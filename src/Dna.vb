@@ -9,7 +9,7 @@ Public Class Dna
     Public seq As String
     Public Function Show() As String
         Dim x As String
-        x = name & " " & unlike.ToString & " " & unlikerate.ToString & "%"
+        x = name & " " & unlike.ToString & " " & (unlikerate * 100).ToString & "%"
         For i As Integer = 0 To diff.Length - 1
             x &= diff(i).ToString & ","
         Next
@@ -46,6 +46,7 @@ Public Class Dna
     ''' </summary>
     Public Sub Compare(d1 As Dna)
         Dim d2 As Dna = d1
+        ReDim diff(-1)
         Dim c1() As Char = seq.ToCharArray
         Dim c2() As Char = d2.seq.ToCharArray
         Dim ls As Integer = 0
@@ -97,7 +98,7 @@ Public Class Dna
         For i As Integer = ls To le
             If c1(i).Equals(c2(i)) = False Then
                 count += 1
-                ' diff is resized to the mismatch count; with no mismatches it is left as it was.
+                ' diff is emptied above and grows to the mismatch count.
                 ReDim Preserve diff(count - 1)
                 diff(count1) = i
                 count1 += 1
