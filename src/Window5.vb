@@ -165,8 +165,8 @@ Public Class Window5
             End If
         Next
 
-        ' These graphics only supply the resolution for the new bitmaps; the variables are then
-        ' pointed at the bitmaps.
+        ' These graphics only supply the resolution for the new bitmaps; they are disposed and the
+        ' variables are then pointed at the bitmaps.
         Dim g As Graphics = PictureBox1.CreateGraphics
         Dim g1 As Graphics = PictureBox3.CreateGraphics
         Dim g2 As Graphics = PictureBox4.CreateGraphics
@@ -189,6 +189,10 @@ Public Class Window5
         bmp2 = New Bitmap(PictureBox3.Width, CInt(picHeight), g1)
         bmp4 = New Bitmap(180, 40, g2)
         bmp5 = New Bitmap(CInt(picWidth), 40, g3)
+        g.Dispose()
+        g1.Dispose()
+        g2.Dispose()
+        g3.Dispose()
 
         g = Graphics.FromImage(bmp)
         g1 = Graphics.FromImage(bmp2)
@@ -397,6 +401,11 @@ Public Class Window5
         g1.Dispose()
         g2.Dispose()
         g3.Dispose()
+        blackPen.Dispose()
+        f.Dispose()
+        f2.Dispose()
+        fFam.Dispose()
+        txtBrush.Dispose()
 
         'set max value of scrollbar
         If PictureBox2.Width >= PictureBox1.Width Then
