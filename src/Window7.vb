@@ -241,6 +241,7 @@ Public Class Window7
 
         Dim outimage As New Bitmap(PictureBox1.Width * mult, PictureBox1.Height * mult, _
                                grap)
+        grap.Dispose()
 
         '对象是空的 - 需要分配
         grap = Graphics.FromImage(outimage)     '获得主要区域
@@ -377,7 +378,10 @@ Public Class Window7
         grap.DrawLine(pen, 17 * s5 * mult, 0, 17 * s5 * mult, (PictureBox1.Height - 2 * font5 - 6) * mult + fontsize)
         grap.DrawLine(pen, 17 * s5 * mult, (PictureBox1.Height - 2 * font5 - 6) * mult + fontsize, (PictureBox1.Width - 51 * s5 - 4) * mult, (PictureBox1.Height - 2 * font5 - 6) * mult + fontsize)
 
+        ' The chart of an earlier click is freed once the new one is shown.
+        Dim oldimage As Image = PictureBox1.Image
         PictureBox1.Image = outimage
+        If oldimage IsNot Nothing Then oldimage.Dispose()
 
 
         '-------------------------------------------------------------分析图像保存
@@ -389,6 +393,10 @@ Public Class Window7
 
         FS.Close()
         grap.Dispose()
+        pen.Dispose()
+        fontf.Dispose()
+        fontfw.Dispose()
+        brush.Dispose()
 
     End Sub
 
