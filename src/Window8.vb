@@ -365,6 +365,7 @@ Public Class Window8
 
         '创建画布
         bmp = New Bitmap(PictureBox1.Width * n, PictureBox1.Height * n, g)
+        g.Dispose()
         g = Graphics.FromImage(bmp) '初始化
         g.Clear(PictureBox1.BackColor)
 
@@ -445,7 +446,10 @@ Public Class Window8
         point.Y = 6 * n
         g.DrawString(containt.ToString, font, bsb, point)
 
+        ' The tree of an earlier DRAW is freed once the new one is shown.
+        Dim oldimage As Image = PictureBox1.Image
         PictureBox1.Image = bmp '载入bitmap，完成
+        If oldimage IsNot Nothing Then oldimage.Dispose()
 
         '保存
         Dim l553 As String = Directory.GetCurrentDirectory() 'path
@@ -455,6 +459,10 @@ Public Class Window8
         fs12.Close()
 
         g.Dispose()
+        pen.Dispose()
+        font.Dispose()
+        strFont.Dispose()
+        bsb.Dispose()
     End Sub
 
     ''' <summary>
@@ -484,9 +492,13 @@ Public Class Window8
         Dim atop As Single = up + tata * stata / 2 / stot
         Dim btop As Single = abtm - tata * sbtm / 2 / stot
 
+        ' Each subtree draws with a graphics of its own; the caller's is disposed first and the
+        ' caller goes on with this one, which DRAW disposes at the end.
+        g.Dispose()
         g = PictureBox1.CreateGraphics '初始化
 
         '创建画布
+        g.Dispose()
         g = Graphics.FromImage(bmp) '初始化
 
         Dim pen As Pen = New Pen(Color.Black) 'black
@@ -546,6 +558,10 @@ Public Class Window8
 
         point = New PointF((root + 5) * n, ((ctree(tr).ay + ctree(tr).by) / 2 - 5) * n) '点坐标 
         If tmpstr <> "" Then g.DrawString(tmpstr, font, bsb, point)
+        pen.Dispose()
+        font.Dispose()
+        strFont.Dispose()
+        bsb.Dispose()
 
     End Sub
 
