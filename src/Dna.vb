@@ -21,14 +21,10 @@ Public Class Dna
     ''' </summary>
     Public Function Copy() As Dna
         Dim d As New Dna
-        Dim a1 As String = name
-        Dim a2 As Integer = unlike
-        Dim a3 As Double = unlikerate
-        Dim a4 As String = seq
-        d.name = a1
-        d.unlike = a2
-        d.unlikerate = a3
-        d.seq = a4
+        d.name = name
+        d.unlike = unlike
+        d.unlikerate = unlikerate
+        d.seq = seq
         ReDim d.diff(diff.Length - 1)
         Array.Copy(diff, d.diff, diff.Length)
         Return d
@@ -45,14 +41,13 @@ Public Class Dna
     ''' {4}, unlike = 1 and unlikerate = 0.25.
     ''' </summary>
     Public Sub Compare(d1 As Dna)
-        Dim d2 As Dna = d1
         ReDim diff(-1)
         Dim c1() As Char = seq.ToCharArray
-        Dim c2() As Char = d2.seq.ToCharArray
+        Dim c2() As Char = d1.seq.ToCharArray
         Dim ls As Integer = 0
         Dim le As Integer = Len(seq) - 1
         Dim rs As Integer = 0
-        Dim re As Integer = Len(d2.seq) - 1
+        Dim re As Integer = Len(d1.seq) - 1
         For i As Integer = 0 To Len(seq) - 1
             If c1(i) <> "-" Then
                 Exit For
@@ -65,13 +60,13 @@ Public Class Dna
             End If
             le -= 1
         Next
-        For i As Integer = 0 To Len(d2.seq) - 1
+        For i As Integer = 0 To Len(d1.seq) - 1
             If c2(i) <> "-" Then
                 Exit For
             End If
             rs += 1
         Next
-        For i As Integer = Len(d2.seq) - 1 To 0 Step -1
+        For i As Integer = Len(d1.seq) - 1 To 0 Step -1
             If c2(i) <> "-" Then
                 Exit For
             End If
@@ -94,14 +89,12 @@ Public Class Dna
         Dim length As Integer = 0
         length = le - ls + 1
         Dim count As Integer = 0
-        Dim count1 As Integer = 0
         For i As Integer = ls To le
             If c1(i).Equals(c2(i)) = False Then
                 count += 1
                 ' diff is emptied above and grows to the mismatch count.
                 ReDim Preserve diff(count - 1)
-                diff(count1) = i
-                count1 += 1
+                diff(count - 1) = i
             End If
         Next
         unlike = count

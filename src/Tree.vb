@@ -5,8 +5,8 @@ Public Class Tree '树的类定义
     ''' </summary>
     Public a As String = "" '分支节点
     Public b As String = ""
-    Public aen As Boolean = "false" '分支是否只是终端
-    Public ben As Boolean = "false"
+    Public aen As Boolean = False '分支是否只是终端
+    Public ben As Boolean = False
     Public ac As Single = 0 '数据
     Public bc As Single = 0
     Public ay As Single = 0 '绘画的坐标
