@@ -256,10 +256,9 @@ Public Class Window1
                             Loop
                             '使用muscle进行序列排列
                             Dim arguments1 As String = "-in """ + seqpath + """ -fastaout """ + appDir + "\result\seqsa.fa"""
-                            Dim command1 As String = musclepath
                             Dim muscleProcess As New Process()
                             With muscleProcess.StartInfo
-                                .FileName = command1
+                                .FileName = musclepath
                                 .Arguments = arguments1
                             End With
                             muscleProcess.Start()

@@ -172,13 +172,11 @@ Public Class Window2
 
         Dim patha = apppath & "\result\seqsa.fa"
         Dim cmdargs As String = "-in " & Chr(34) & Path & Chr(34) & " -fastaout " & Chr(34) & patha & Chr(34)
-        Dim cmdFile As String
-        cmdFile = musclepath
 
         'start muscle
         Dim p As New Process
         With p.StartInfo
-            .FileName = cmdFile
+            .FileName = musclepath
             .Arguments = cmdargs
         End With
         p.Start()

@@ -101,15 +101,13 @@ Public Class Window5
         tmpseq = dnas(0).seq
 
         'move your sequence on the first place
-        Dim tmp As String
         For i = 1 To dnas.Length - 1
             ' InStr is case sensitive here, and only the first match is swapped with the old first
             ' record.
             If (InStr(dnas(i).name, "your") <> 0) Then
 
-                tmp = dnas(i).seq
                 dnas(0).name = "your sequence"
-                dnas(0).seq = tmp
+                dnas(0).seq = dnas(i).seq
 
                 dnas(i).name = tmpname
                 dnas(i).seq = tmpseq

@@ -79,10 +79,8 @@ Public Class Window7
         ' starts at 1, so a query already in slot 0 keeps its own name.
         For m = 1 To mDna.Length - 1
             If InStr(mDna(m).name, "your") <> 0 Then
-                Dim s As String
-                s = mDna(m).seq
                 mDna(0).name = "your_seq"
-                mDna(0).seq = s
+                mDna(0).seq = mDna(m).seq
                 mDna(m).name = vname
                 mDna(m).seq = vseq
                 Exit For

@@ -41,7 +41,7 @@ Public Class Window8
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '构建生化树
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-        Dim dir1 As String = "" & bap & "\result"  '正文文件夹路径
+        Dim dir1 As String = bap & "\result"  '正文文件夹路径
 
         Dim process1name As String
         Dim process1input As String
@@ -77,7 +77,7 @@ Public Class Window8
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '再将序列名输入（因为目前只有序列的索引）
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-        Dim atd As String = "" & dir1 & "\name.txt"
+        Dim atd As String = dir1 & "\name.txt"
 
         ReDim sname(num) '用于储存序列名
         Dim i0 As Integer = 0
@@ -163,8 +163,7 @@ Public Class Window8
         '把A分支的bootstrap切下来，并重新给tr.a赋值
         la1 = str0.LastIndexOf(":")   '找到最后一个冒号
         ' Val reads a dot as the decimal separator, as PhyML writes it, whatever the culture.
-        Dim ah As Single = Val(str0.Substring(la1 + 1))
-        ctree(0).ac = ah
+        ctree(0).ac = Val(str0.Substring(la1 + 1))
         str0 = str0.Substring(0, la1)
         If Isend(str0) Then
             ' Leaf labels in the tree are numbers; the implicit conversion picks that line of
@@ -178,8 +177,7 @@ Public Class Window8
 
         '把B分支的bootstrap切下来，并重新给tr.b赋值
         la1 = str1.LastIndexOf(":")   '找到最后一个冒号
-        Dim bh As Single = Val(str1.Substring(la1 + 1))
-        ctree(0).bc = bh
+        ctree(0).bc = Val(str1.Substring(la1 + 1))
         str1 = str1.Substring(0, la1)
         If Isend(str1) Then
             ctree(0).b = sname(str1)
@@ -251,8 +249,6 @@ Public Class Window8
         ctree(indt).bt = str.Substring(la1 + 1)
         str = str.Substring(1, la1 - 1)
         Dim si As Integer = str.IndexOf(",") '开始判断逗号的位置
-        Dim ah As Single
-        Dim bh As Single
         Dim si1 = 0
         Dim si2 = 0
         While si >= 0
@@ -297,8 +293,7 @@ Public Class Window8
 
         '读取AN的bootstrap
         la1 = str0.LastIndexOf(":")   '找到最后一个冒号
-        ah = Val(str0.Substring(la1 + 1))
-        ctree(indt).ac = ah
+        ctree(indt).ac = Val(str0.Substring(la1 + 1))
         str0 = str0.Substring(0, la1)
         If Isend(str0) Then
             ctree(indt).a = sname(str0)
@@ -311,8 +306,7 @@ Public Class Window8
 
         '读取BN的Bootstrap
         la1 = (str1.LastIndexOf(":"))  '找到最后一个冒号
-        bh = Val(str1.Substring(la1 + 1))
-        ctree(indt).bc = bh
+        ctree(indt).bc = Val(str1.Substring(la1 + 1))
         str1 = str1.Substring(0, la1)
         If Isend(str1) Then
             ctree(indt).b = sname(str1)

@@ -61,9 +61,8 @@ Public Class cytb
 			' The user's record is swapped into slot 0, because slot 0 is treated as the query
 			' from here on.
 			If InStr(dna(i).name, "your") <> 0 Then
-				Dim ss2 As String = dna(i).seq
 				dna(0).name = "your sequence"
-				dna(0).seq = ss2
+				dna(0).seq = dna(i).seq
 				dna(i).name = n
 				dna(i).seq = s
 				Exit For

@@ -166,10 +166,9 @@ Public Class cytbin
             em3 = System.IO.File.ReadAllText(pseqfa)
         Loop
         Dim cmstr1 = "-in """ & pseqfa & """ -fastaout """ & cdir & "\result\seqsa.fa"""
-        Dim command As String = pmuse
         Dim p As New Process
         With p.StartInfo
-            .FileName = command
+            .FileName = pmuse
             .Arguments = cmstr1
         End With
         p.Start()

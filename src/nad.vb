@@ -86,9 +86,8 @@ Public Class nad
         Dim tempseq As String = dsna(0).seq
         For i As Integer = 1 To dsna.Length - 1
             If (InStr(dsna(i).name, "your") <> 0) Then
-                Dim temp As String = dsna(i).seq
                 dsna(0).name = "your sequence"
-                dsna(0).seq = temp
+                dsna(0).seq = dsna(i).seq
                 dsna(i).name = tempname
                 dsna(i).seq = tempseq
                 Exit For
