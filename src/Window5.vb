@@ -246,7 +246,7 @@ Public Class Window5
         ' digits on the y 30 line.
         For i = 0 To lenMax - 1
 
-            strPost = CInt(i + 1).ToString
+            strPost = (i + 1).ToString
             pt.X = dnaDistx * i
             pt.Y = 0
             'now drawstring two digit

@@ -102,7 +102,7 @@ Public Class nad
             ' count ends at the last non-gap character, so trailing gaps shift nothing.
             For j As Integer = q.Length - 1 To 0 Step -1
 
-                If (CStr(q(j)) <> "-") Then
+                If (q(j) <> "-") Then
                     Exit For
                 End If
                 count = count - 1
@@ -111,7 +111,7 @@ Public Class nad
             For v As Integer = 0 To count
                 ' Every internal gap moves all 13 sites one place right, wherever the gap lies.
                 ' With two gaps, 45 becomes 47 and 435 becomes 437.
-                If (CStr(q(v)) = "-") Then
+                If (q(v) = "-") Then
 
                     For h As Integer = 0 To 12
                         dsna(a).diff(h) = dsna(a).diff(h) + 1
