@@ -81,7 +81,7 @@ Public Class Window8
 
         ReDim sname(num) '用于储存序列名
         Dim i0 As Integer = 0
-        For Each line As String In File.ReadAllText(atd).Split(Chr(10))
+        For Each line As String In File.ReadAllText(atd).Split(ControlChars.Lf)
 
 
             ' Lines beyond num+1 are ignored.
@@ -305,7 +305,7 @@ Public Class Window8
 
 
         '读取BN的Bootstrap
-        la1 = (str1.LastIndexOf(":"))  '找到最后一个冒号
+        la1 = str1.LastIndexOf(":")  '找到最后一个冒号
         ctree(indt).bc = Val(str1.Substring(la1 + 1))
         str1 = str1.Substring(0, la1)
         If Isend(str1) Then
