@@ -171,7 +171,7 @@ Public Class Window2
         Loop
 
         Dim patha = apppath & "\result\seqsa.fa"
-        Dim cmdargs As String = "-in " & Chr(34) & Path & Chr(34) & " -fastaout " & Chr(34) & patha & Chr(34)
+        Dim cmdargs As String = "-in " & ControlChars.Quote & Path & ControlChars.Quote & " -fastaout " & ControlChars.Quote & patha & ControlChars.Quote
 
         'start muscle
         Dim p As New Process

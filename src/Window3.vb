@@ -57,7 +57,7 @@ Public Class Window3
             TextBox.Text = dna_string
         Else
 
-            dna_string = Replace(dna_string, Chr(13) & Chr(10), "$", , , vbBinaryCompare)
+            dna_string = Replace(dna_string, vbCrLf, "$", , , vbBinaryCompare)
             Dim done As Boolean = False
             For Each s As String In dna_string.Split("$"c)
                 If done = True Then
@@ -98,7 +98,7 @@ Public Class Window3
 
         ' After this, splitting on "$" gives one piece per CR LF line, so each record must be one
         ' header line then one sequence line.
-        dna_string = Replace(dna_string, Chr(13) & Chr(10), "$", , , vbBinaryCompare)
+        dna_string = Replace(dna_string, vbCrLf, "$", , , vbBinaryCompare)
         Dim pair_count As Integer = 0
         Dim one_of_two As Boolean = True
         For Each s As String In dna_string.Split("$"c)
