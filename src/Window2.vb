@@ -1,9 +1,9 @@
 Imports System.IO
 Public Class Window2
     Private Sub button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button.Click
-        Dim window3 As New Window4
-        window3.TabControl1.SelectedIndex = 2
-        window3.Show()
+        Dim window As New Window4
+        window.TabControl1.SelectedIndex = 2
+        window.Show()
     End Sub
 
     Private Sub button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
@@ -138,16 +138,16 @@ Public Class Window2
             inputseq = Replace(inputseq, "V", "N")
         End If
 
-        Dim cppdna As New Dna
-        cppdna.name = "your_sequence"
-        cppdna.seq = Replace(inputseq, vbCrLf, "")
-        cppdna.seq = Replace(cppdna.seq, vbLf, "")
-        cppdna.seq = Replace(cppdna.seq, vbCr, "")
-        cppdna.seq = Replace(cppdna.seq, " ", "")
+        Dim your_sequence As New Dna
+        your_sequence.name = "your_sequence"
+        your_sequence.seq = Replace(inputseq, vbCrLf, "")
+        your_sequence.seq = Replace(your_sequence.seq, vbLf, "")
+        your_sequence.seq = Replace(your_sequence.seq, vbCr, "")
+        your_sequence.seq = Replace(your_sequence.seq, " ", "")
 
         ' The leading line break keeps the new header on its own line even when the database file
         ' lacks a trailing newline.
-        Dim seq2 As String = vbCrLf & ">" & cppdna.name & vbCrLf & cppdna.seq
+        Dim seq2 As String = vbCrLf & ">" & your_sequence.name & vbCrLf & your_sequence.seq
         Dim seq1 As String = File.ReadAllText(Path)
         seq1 = seq1 & seq2
 
@@ -249,34 +249,34 @@ Public Class Window2
         Next
 
         Path = apppath & "\result\name.txt"
-        Dim fileReader01 As StreamWriter = New StreamWriter(Path, False)
+        Dim nameWriter As StreamWriter = New StreamWriter(Path, False)
         k = 0
 
         Do While k <= dnas.Length - 1
-            fileReader01.WriteLine(dnas(k).name)
+            nameWriter.WriteLine(dnas(k).name)
             k = k + 1
         Loop
-        fileReader01.Close()
+        nameWriter.Close()
 
         Path = apppath & "\result\seqp.phy"
-        Dim fileReader As StreamWriter = New StreamWriter(Path, False)
+        Dim phyWriter As StreamWriter = New StreamWriter(Path, False)
 
         ' PHYLIP header is the record count and the first sequence's length, e.g. "25 420".
-        fileReader.WriteLine(dnas.Length.ToString & " " & Len(dnas(0).seq).ToString)
+        phyWriter.WriteLine(dnas.Length.ToString & " " & Len(dnas(0).seq).ToString)
         k = 0
         Do While k <= dnas.Length - 1
             ' Entries are labelled by index; line k+1 of name.txt holds the matching name.
-            fileReader.WriteLine(k)
-            fileReader.WriteLine(dnas(k).seq)
+            phyWriter.WriteLine(k)
+            phyWriter.WriteLine(dnas(k).seq)
             k = k + 1
         Loop
 
-        fileReader.Close()
+        phyWriter.Close()
 
         If Not My.Computer.FileSystem.FileExists(Path) Then MessageBox.Show("Please wait a minute.")
 
-        Dim group As New nad
-        group.Show()
+        Dim window As New nad
+        window.Show()
 
 
     End Sub
