@@ -424,22 +424,22 @@ Public Class Window5
 
     Private Sub button_Click(sender As Object, e As EventArgs) Handles Button.Click
         ' All three windows are built on every click, but only the one picked by d is shown.
-        Dim myForm8 As New Window6
-        Dim myForm9 As New Window7
-        Dim myForm10 As New Window9
+        Dim f6 As New Window6
+        Dim f7 As New Window7
+        Dim f9 As New Window9
         If d = 0 Then
 
-            myForm8.Show()
+            f6.Show()
 
         ElseIf d = 1 Then
 
 
-            myForm9.Show()
+            f7.Show()
 
 
         ElseIf d = 2 Then
 
-            myForm10.Show()
+            f9.Show()
 
 
         End If
