@@ -24,9 +24,9 @@ Public Class Window8
             Exit Sub
         End If
 
-        Dim qw As String = bap & "\PhyML.exe"
+        Dim phymlpath As String = bap & "\PhyML.exe"
 
-        If My.Computer.FileSystem.FileExists(qw) Then
+        If My.Computer.FileSystem.FileExists(phymlpath) Then
 
         Else
             MsgBox("PhyML.exe not found." & vbCrLf & "Please copy PhyML.exe to " + bap)
@@ -77,11 +77,11 @@ Public Class Window8
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '再将序列名输入（因为目前只有序列的索引）
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-        Dim atd As String = dir1 & "\name.txt"
+        Dim namepath As String = dir1 & "\name.txt"
 
         ReDim sname(num) '用于储存序列名
         Dim i0 As Integer = 0
-        For Each line As String In File.ReadAllText(atd).Split(ControlChars.Lf)
+        For Each line As String In File.ReadAllText(namepath).Split(ControlChars.Lf)
 
 
             ' Lines beyond num+1 are ignored.
@@ -446,11 +446,11 @@ Public Class Window8
         If oldimage IsNot Nothing Then oldimage.Dispose()
 
         '保存
-        Dim l553 As String = Directory.GetCurrentDirectory() 'path
+        Dim apppath As String = Directory.GetCurrentDirectory() 'path
         ' FileMode.Create overwrites any earlier Tree.png.
-        Dim fs12 As New FileStream(l553 & "\result\Tree.png", FileMode.Create)
-        PictureBox1.Image.Save(fs12, ImageFormat.Png)
-        fs12.Close()
+        Dim fs As New FileStream(apppath & "\result\Tree.png", FileMode.Create)
+        PictureBox1.Image.Save(fs, ImageFormat.Png)
+        fs.Close()
 
         g.Dispose()
         pen.Dispose()
