@@ -21,14 +21,14 @@ Public Class cytb
 			MessageBox.Show("Application-path should not contains blank. Please rename the foldername then try again.")
 			Exit Sub
 		End If
-		Dim msg As String = File.ReadAllText(app_path & "\result\seqsa.fa")
+		Dim txt As String = File.ReadAllText(app_path & "\result\seqsa.fa")
 		' One slot per '>' header; a file with no header gives no slot, and dna(0) below then
 		' fails.
-		Dim dna(Len(msg) - Len(Replace(msg, ">", "")) - 1) As Dna
+		Dim dna(Len(txt) - Len(Replace(txt, ">", "")) - 1) As Dna
 		For i As Integer = 0 To dna.Length - 1
 			dna(i) = New Dna
 		Next
-		Dim ss As String = Replace(msg, ">", "")
+		Dim ss As String = Replace(txt, ">", "")
 		' Each sequence must sit on one line: names and sequences are taken in turn from the
 		' '$'-split pieces, so a wrapped sequence shifts every later record.
 		ss = Replace(ss, vbCrLf, "$")
@@ -108,7 +108,7 @@ Public Class cytb
 				End If
 			Next
 		Next
-		Dim nosequence As Integer = -1
+		Dim differing As Integer = -1
 		d = 0
 		' A site match sets d to 3 and the scan goes on. The first reference identical over the
 		' whole aligned string stops it with 1 or 2; otherwise the last site match is kept.
@@ -129,12 +129,12 @@ Public Class cytb
 		Next
 		Dim listt() As Integer = {-1}
 		For i As Integer = 1 To dna.Length - 1
-			If dna(i).unlike <> 0 Then nosequence = i
+			If dna(i).unlike <> 0 Then differing = i
 		Next
 		' The table is built only when some reference differs at a site.
-		If nosequence >= 0 Then
-			ReDim listt(dna(nosequence).diff.Length - 1)
-			Array.Copy(dna(nosequence).diff, listt, dna(nosequence).diff.Length)
+		If differing >= 0 Then
+			ReDim listt(dna(differing).diff.Length - 1)
+			Array.Copy(dna(differing).diff, listt, dna(differing).diff.Length)
 			Dim count As Integer = listt.Length
 			For i As Integer = 0 To dna.Length - 1
 				If dna(i).unlike <> 0 Then

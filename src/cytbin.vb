@@ -130,15 +130,15 @@ Public Class cytbin
             End If
         End If
 
-        Dim qc As New Dna
-        qc.name = "your_seq"
-        qc.seq = Replace(ipt, vbCrLf, "")
-        qc.seq = Replace(qc.seq, vbLf, "")
-        qc.seq = Replace(qc.seq, vbCr, "")
-        qc.seq = Replace(qc.seq, " ", "")
+        Dim query As New Dna
+        query.name = "your_seq"
+        query.seq = Replace(ipt, vbCrLf, "")
+        query.seq = Replace(query.seq, vbLf, "")
+        query.seq = Replace(query.seq, vbCr, "")
+        query.seq = Replace(query.seq, " ", "")
         ' The leading line break starts the new record on its own line even when the reference
         ' file has no trailing newline.
-        Dim seq As String = vbCrLf & ">" & qc.name & vbCrLf & qc.seq
+        Dim seq As String = vbCrLf & ">" & query.name & vbCrLf & query.seq
 
 
         Dim em As String = System.IO.File.ReadAllText(pmefa)
@@ -226,8 +226,8 @@ Public Class cytbin
             flag1 = Not flag1
         Next
 
-        Dim psq2 As String = cdir & "\result\name.txt"
-        Dim sw As New System.IO.StreamWriter(psq2, False)
+        Dim pname As String = cdir & "\result\name.txt"
+        Dim sw As New System.IO.StreamWriter(pname, False)
         For it1 = 0 To spl.Length - 1
             sw.WriteLine(spl(it1).name)
         Next
