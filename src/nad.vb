@@ -25,9 +25,9 @@ Public Class nad
 
         '--------------------------------------------------------------
         ' Array within array
-        Dim dsna(length - 1) As Dna
-        For i = 0 To dsna.Length - 1
-            dsna(i) = New Dna()
+        Dim dnas(length - 1) As Dna
+        For i = 0 To dnas.Length - 1
+            dnas(i) = New Dna()
         Next
         '--------------------------------------------------------------
         ' read fasta
@@ -46,7 +46,7 @@ Public Class nad
         Dim isName As Boolean = True
         For Each part As String In body.Split("$"c)
             ' Parts beyond the counted records are ignored.
-            If idx >= dsna.Length Then
+            If idx >= dnas.Length Then
                 Exit For
             End If
             If isName Then
@@ -57,24 +57,24 @@ Public Class nad
                     part = part.Substring(0, blank)
                 End If
                 part = Replace(part, "_", " ")
-                dsna(idx).name = part
+                dnas(idx).name = part
             Else
-                dsna(idx).seq = part
+                dnas(idx).seq = part
                 ' Thirteen zero-based barcode sites. The column headings add 1 to each.
-                dsna(idx).diff = New Integer(12) {}
-                dsna(idx).diff(0) = 45
-                dsna(idx).diff(1) = 46
-                dsna(idx).diff(2) = 137
-                dsna(idx).diff(3) = 174
-                dsna(idx).diff(4) = 195
-                dsna(idx).diff(5) = 216
-                dsna(idx).diff(6) = 228
-                dsna(idx).diff(7) = 247
-                dsna(idx).diff(8) = 329
-                dsna(idx).diff(9) = 369
-                dsna(idx).diff(10) = 370
-                dsna(idx).diff(11) = 401
-                dsna(idx).diff(12) = 435
+                dnas(idx).diff = New Integer(12) {}
+                dnas(idx).diff(0) = 45
+                dnas(idx).diff(1) = 46
+                dnas(idx).diff(2) = 137
+                dnas(idx).diff(3) = 174
+                dnas(idx).diff(4) = 195
+                dnas(idx).diff(5) = 216
+                dnas(idx).diff(6) = 228
+                dnas(idx).diff(7) = 247
+                dnas(idx).diff(8) = 329
+                dnas(idx).diff(9) = 369
+                dnas(idx).diff(10) = 370
+                dnas(idx).diff(11) = 401
+                dnas(idx).diff(12) = 435
                 idx = idx + 1
             End If
             isName = Not isName
@@ -82,22 +82,22 @@ Public Class nad
 
         ' The first record whose name contains "your" (case-sensitive) is swapped into slot 0. Its
         ' sites are never shifted, because the gap loop starts at 1.
-        Dim tempname As String = dsna(0).name
-        Dim tempseq As String = dsna(0).seq
-        For i As Integer = 1 To dsna.Length - 1
-            If (InStr(dsna(i).name, "your") <> 0) Then
-                dsna(0).name = "your sequence"
-                dsna(0).seq = dsna(i).seq
-                dsna(i).name = tempname
-                dsna(i).seq = tempseq
+        Dim tempname As String = dnas(0).name
+        Dim tempseq As String = dnas(0).seq
+        For i As Integer = 1 To dnas.Length - 1
+            If (InStr(dnas(i).name, "your") <> 0) Then
+                dnas(0).name = "your sequence"
+                dnas(0).seq = dnas(i).seq
+                dnas(i).name = tempname
+                dnas(i).seq = tempseq
                 Exit For
             End If
         Next
 
 
-        For a As Integer = 1 To dsna.Length - 1
+        For a As Integer = 1 To dnas.Length - 1
 
-            Dim q As Char() = dsna(a).seq.ToCharArray()
+            Dim q As Char() = dnas(a).seq.ToCharArray()
             Dim count As Integer = q.Length - 1
             ' count ends at the last non-gap character, so trailing gaps shift nothing.
             For j As Integer = q.Length - 1 To 0 Step -1
@@ -114,7 +114,7 @@ Public Class nad
                 If (q(v) = "-") Then
 
                     For h As Integer = 0 To 12
-                        dsna(a).diff(h) = dsna(a).diff(h) + 1
+                        dnas(a).diff(h) = dnas(a).diff(h) + 1
                     Next
 
                 End If
@@ -126,15 +126,15 @@ Public Class nad
         '-----------------
         ' different site
         '----------------
-        Dim take As Char() = dsna(0).seq.ToCharArray()
+        Dim take As Char() = dnas(0).seq.ToCharArray()
 
-        For i As Integer = 1 To dsna.Length - 1
-            Dim compare As Char() = dsna(i).seq.ToCharArray()
+        For i As Integer = 1 To dnas.Length - 1
+            Dim compare As Char() = dnas(i).seq.ToCharArray()
             For j As Integer = 0 To 12
                 ' Each sequence must be longer than its highest shifted site. unlike counts the
                 ' sites whose base differs from the user's.
-                If (compare(dsna(i).diff(j)) <> take(dsna(0).diff(j))) Then
-                    dsna(i).unlike = dsna(i).unlike + 1
+                If (compare(dnas(i).diff(j)) <> take(dnas(0).diff(j))) Then
+                    dnas(i).unlike = dnas(i).unlike + 1
                 End If
             Next
         Next
@@ -144,20 +144,20 @@ Public Class nad
         '------------------------------------
         Dim has As Integer = -1
         d = 0
-        For i As Integer = 1 To dsna.Length - 1
+        For i As Integer = 1 To dnas.Length - 1
 
             ' d is 0 for no match, 1 for a match whose name holds one of the listed numbers, 2 for
             ' a match identical over the whole sequence, and 3 for a match at the sites only.
             ' Codes 1 and 2 end the scan; 3 keeps scanning, so same ends as the last match's name.
-            If (dsna(i).unlike = 0) Then
+            If (dnas(i).unlike = 0) Then
 
-                same = dsna(i).name
+                same = dnas(i).name
                 d = 3
                 If (same.IndexOf("352") >= 0 OrElse same.IndexOf("420") >= 0 OrElse same.IndexOf("417") >= 0 OrElse same.IndexOf("390") >= 0 OrElse same.IndexOf("360") >= 0) Then
                     d = 1
                     Exit For
                 Else
-                    If (dsna(i).seq.Equals(dsna(0).seq)) Then
+                    If (dnas(i).seq.Equals(dnas(0).seq)) Then
                         d = 2
                         Exit For
                     End If
@@ -171,8 +171,8 @@ Public Class nad
         'focus
         '------------
 
-        For i As Integer = 1 To dsna.Length - 1
-            If (dsna(i).unlike <> 0) Then
+        For i As Integer = 1 To dnas.Length - 1
+            If (dnas(i).unlike <> 0) Then
                 has = i
                 Exit For
             End If
@@ -186,21 +186,21 @@ Public Class nad
         Dim lines2() As Integer = {-1}
         ' When no reference differs at any site, no columns or rows are added.
         If (has >= 0) Then
-            lines2 = New Integer(dsna(has).diff.Length - 1) {}
+            lines2 = New Integer(dnas(has).diff.Length - 1) {}
 
-            Array.Copy(dsna(has).diff, lines2, dsna(has).diff.Length)
+            Array.Copy(dnas(has).diff, lines2, dnas(has).diff.Length)
 
             Dim temp As Integer = lines2.Length
 
-            For i As Integer = 0 To dsna.Length - 1
-                If dsna(i).unlike <> 0 Then
-                    For w As Integer = 0 To dsna(i).diff.Length - 1
+            For i As Integer = 0 To dnas.Length - 1
+                If dnas(i).unlike <> 0 Then
+                    For w As Integer = 0 To dnas(i).diff.Length - 1
                         ' Builds the union of the sites of every differing reference without
                         ' duplicates; sorting orders the columns.
-                        If Array.IndexOf(lines2, dsna(i).diff(w)) < 0 Then
+                        If Array.IndexOf(lines2, dnas(i).diff(w)) < 0 Then
                             temp += 1
                             ReDim Preserve lines2(temp - 1)
-                            lines2(temp - 1) = dsna(i).diff(w)
+                            lines2(temp - 1) = dnas(i).diff(w)
 
                         End If
                     Next
@@ -216,13 +216,13 @@ Public Class nad
                 Me.ListView.Columns.Add((lines2(a) + 1).ToString, 40, HorizontalAlignment.Center)
             Next
 
-            Dim item0 As New ListViewItem(dsna(0).name)
+            Dim item0 As New ListViewItem(dnas(0).name)
             item0.UseItemStyleForSubItems = False
             For a As Integer = 0 To lines2.Length - 1
 
                 ' Mid is 1-based. Past the end of the sequence it returns an empty string, leaving
                 ' an uncoloured cell.
-                c = Mid(dsna(0).seq, lines2(a) + 1, 1)
+                c = Mid(dnas(0).seq, lines2(a) + 1, 1)
 
                 Dim subItem As ListViewItem.ListViewSubItem = item0.SubItems.Add(c)
 
@@ -248,13 +248,13 @@ Public Class nad
             Me.ListView.Items.Add(item0)
 
 
-            For i As Integer = 1 To dsna.Length - 1
-                Dim item1 As New ListViewItem(dsna(i).name)
+            For i As Integer = 1 To dnas.Length - 1
+                Dim item1 As New ListViewItem(dnas(i).name)
                 item1.UseItemStyleForSubItems = False
                 For j As Integer = 0 To lines2.Length - 1
-                    If (Array.IndexOf(dsna(i).diff, lines2(j)) >= 0) Then
+                    If (Array.IndexOf(dnas(i).diff, lines2(j)) >= 0) Then
 
-                        c = Mid(dsna(i).seq, lines2(j) + 1, 1)
+                        c = Mid(dnas(i).seq, lines2(j) + 1, 1)
 
                         Dim subItem As ListViewItem.ListViewSubItem = item1.SubItems.Add(c)
 
@@ -284,7 +284,7 @@ Public Class nad
                     Else
 
 
-                        c = Mid(dsna(i).seq, lines2(j) + 1, 1)
+                        c = Mid(dnas(i).seq, lines2(j) + 1, 1)
 
                         Dim subItem As ListViewItem.ListViewSubItem = item1.SubItems.Add(c)
 
