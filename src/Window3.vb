@@ -30,9 +30,9 @@ Public Class Window3
 
         Dim direct As String = Directory.GetCurrentDirectory()
 
-        Dim file_name As String = direct + "\" + "database"
-        If Not My.Computer.FileSystem.DirectoryExists(file_name) Then
-            MessageBox.Show("Please copy the .fa files to " + file_name)
+        Dim database_dir As String = direct + "\" + "database"
+        If Not My.Computer.FileSystem.DirectoryExists(database_dir) Then
+            MessageBox.Show("Please copy the .fa files to " + database_dir)
             Exit Sub
         End If
         If direct.IndexOf(" ") >= 0 Then
