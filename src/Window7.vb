@@ -47,16 +47,16 @@ Public Class Window7
         Next
         Dim itmp As Integer
         itmp = 0
-        Dim aa As Boolean = True
+        Dim nameline As Boolean = True
         Dim vname, vseq As String
         ' Each CRLF becomes "$" and any other LF is dropped, so every record must be one header
-        ' line followed by exactly one sequence line; aa alternates between the two.
+        ' line followed by exactly one sequence line; nameline alternates between the two.
         vstrseq = Replace(Replace(Replace(vstrseq, ">", ""), vbCrLf, "$"), vbLf, "")
         Dim vData() As String = vstrseq.Split(New Char() {"$"c})
         For Each seq As String In vData
             ' Pieces beyond the counted records, like the one after a final line break, are ignored.
             If itmp >= mDna.Length Then Exit For
-            If aa Then
+            If nameline Then
                 Dim strIndex As Integer
                 strIndex = seq.IndexOf(" ")
                 ' Requiring strIndex > 0 keeps a name that starts with a space from becoming
@@ -70,7 +70,7 @@ Public Class Window7
                 mDna(itmp).seq = seq
                 itmp = itmp + 1
             End If
-            aa = Not aa
+            nameline = Not nameline
         Next
         vname = mDna(0).name
         vseq = mDna(0).seq
