@@ -28,7 +28,7 @@ Public Class Window7
         ' The compact size hides the chart area until Button1 enlarges the window.
         Me.Height = 165
 
-        '---------------------------------2附录A.对p-distance作图
+        '---------------------------------对p-distance作图
         Dim MyPath = System.IO.Directory.GetCurrentDirectory
         If MyPath.IndexOf(" ") >= 0 Then
             MessageBox.Show("Application-path should not contains blank. Please rename the foldername then try again.")
